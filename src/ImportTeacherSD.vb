@@ -138,7 +138,7 @@ Public Class ImportTeacherSD
                 Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
                 Try
                     xlWorkSheet = xlWorkBook.Worksheets(1)
-                    xlWorkSheet.Name = "Student Record"
+                    xlWorkSheet.Name = "TeacherData"
 
                 Catch ex As OleDbException
                     MsgBox("ERROR:" & ex.Source & " " & ex.Message)
@@ -169,9 +169,7 @@ Public Class ImportTeacherSD
                 End With
 
                 Try
-                    ' Only a workbook that already holds a sheet named TeacherData gets these
-                    ' headers. Without one, this lookup throws and the catch closes Excel with no
-                    ' headers written.
+                    ' Sheet 1 was renamed TeacherData above, so this finds it.
                     xlWorkSheet = xlWorkBook.Worksheets("TeacherData")
                     ' With HDR=YES, row 1 is read as the column names, and Save reads
                     ' [TeacherData$] from this same file.
