@@ -60,6 +60,7 @@ Public Class ExceltoStudent
         con.Open()
         adapter = New OleDbDataAdapter(strselect, con)
         adapter.Fill(dt)
+        con.Close()
         DataGridView1.DataSource = dt
     End Sub
 
@@ -108,6 +109,7 @@ Public Class ExceltoStudent
         dt.Reset()
         ds2.Reset()
         da.Fill(ds2, "StudentRecord")
+        myconn.Close()
         Button2.Enabled = False
         btnExcel.Enabled = True
         Button3.Enabled = False
@@ -161,9 +163,10 @@ Public Class ExceltoStudent
                 ' Offset(1, 0) skips the header row and Resize drops one row, so 4800 rows become
                 ' 4799 data rows (rows 2 to 4800). Rows past 4800 are never filtered or deleted.
                 Dim rngFilteredData As Microsoft.Office.Interop.Excel.Range = rngData.Offset(1, 0).Resize(rngData.Rows.Count - 1)
-                ' Field 30 is column AD, the last column of rngData. Only rows whose AD value
-                ' equals "Accepted" stay visible, and those are the rows deleted next.
-                rngFilteredData.AutoFilter(30, "=Accepted", Microsoft.Office.Interop.Excel.XlAutoFilterOperator.xlAnd)
+                ' The filter is set on rngData, whose row 1 is its header. Field 30 is column AD.
+                ' Only data rows whose AD value equals "Accepted" stay visible, and those are the
+                ' rows deleted next.
+                rngData.AutoFilter(30, "=Accepted", Microsoft.Office.Interop.Excel.XlAutoFilterOperator.xlAnd)
                 Try
                     Dim rngVisible As Microsoft.Office.Interop.Excel.Range = rngFilteredData.SpecialCells(Microsoft.Office.Interop.Excel.XlCellType.xlCellTypeVisible)
                     rngVisible.EntireRow.Delete()
@@ -211,8 +214,8 @@ Public Class ExceltoStudent
                     excelWorksheet.Cells(1, 30) = "DistanceFromSchool"
                     excelWorksheet.Name = "Student Record"
                     ' Closing Excel before the OLE DB reads keeps the workbook from being held
-                    ' open by two programs at once.
-                    excelWorkbook.Close()
+                    ' open by two programs at once; the edits are saved to the file it reads.
+                    excelWorkbook.Close(True)
                     excelApp.Quit()
                     releaseObject(excelApp)
                     releaseObject(excelWorkbook)
@@ -237,7 +240,7 @@ Public Class ExceltoStudent
                 End Try
             Else
                 Close()
-
+                Exit Sub
             End If
 
             Try
@@ -323,6 +326,7 @@ Public Class ExceltoStudent
 
 
             Catch ex As Exception
+                If Not IsDisposed Then MsgBox("ERROR:" & ex.Source & " " & ex.Message)
             End Try
 
         Else
@@ -365,7 +369,7 @@ Public Class ExceltoStudent
                 ' The connection is opened on the spreadsheet. The bracketed MS Access prefix
                 ' sends the rows into StudentRecord in the database, and the $ suffix names the
                 ' worksheet.
-                Sqlcmd.CommandText = "INSERT INTO [MS Access;Database=enterprisedb.mdb; PWD=YourDbPassword].[StudentRecord] SELECT * FROM [Student Record$]"
+                Sqlcmd.CommandText = "INSERT INTO [MS Access;Database=" & Application.StartupPath & "\enterprisedb.mdb; PWD=YourDbPassword].[StudentRecord] SELECT * FROM [Student Record$]"
                 If (oleCon.State = ConnectionState.Open) Then
                     oleCon.Close()
                 End If

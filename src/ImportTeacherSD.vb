@@ -76,6 +76,7 @@ Public Class ImportTeacherSD
         c.Open()
         adapter = New OleDbDataAdapter(strsel, c)
         adapter.Fill(dt)
+        c.Close()
         Me.DataGridView1.DataSource = dt
     End Sub
 
@@ -108,6 +109,7 @@ Public Class ImportTeacherSD
         dt.Reset()
         ds2.Reset()
         da.Fill(ds2, "TeacherData")
+        c.Close()
         Button4.Enabled = False
         Button1.Enabled = True
         Button5.Enabled = False
@@ -151,12 +153,12 @@ Public Class ImportTeacherSD
 
                 With AllColumnsRange
                     ' Offset(1) and Resize(Rows - 1) turn A1:AD4800 into A2:AD4800, which is 4799
-                    ' rows of 30 columns, so row 1 stays outside the filter. Rows below 4800 are
-                    ' never filtered.
+                    ' rows of 30 columns, so row 1 is never deleted. Rows below 4800 are never
+                    ' filtered.
                     Dim HeaderAndDataRange As Excel.Range = AllColumnsRange.Offset(1).Resize(.Rows.Count - 1)
 
-                    ' Limit the range to just those rows with  = "Accepted"
-                    HeaderAndDataRange.AutoFilter(Field:=13, Criteria1:="=Accepted", Operator:=Excel.XlAutoFilterOperator.xlAnd)
+                    ' Limit the data rows to just those with  = "Accepted"; row 1 is the filter's header
+                    .AutoFilter(Field:=13, Criteria1:="=Accepted", Operator:=Excel.XlAutoFilterOperator.xlAnd)
 
                     Try
                         Dim VisibleRowRange As Excel.Range = HeaderAndDataRange.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
@@ -187,7 +189,7 @@ Public Class ImportTeacherSD
                     xlWorkSheet.Cells(1, 12) = "MobileNo"
                     xlWorkSheet.Cells(1, 13) = "BloodGroup"
                     xlWorkSheet.Name = "TeacherData"
-                    xlWorkBook.Close()
+                    xlWorkBook.Close(True)
                     xlApp.Quit()
                     releaseObject(xlApp)
                     releaseObject(xlWorkBook)
@@ -213,6 +215,7 @@ Public Class ImportTeacherSD
 
             Else
                 Me.Close()
+                Exit Sub
             End If
             Try
                 Dim filePath As String = OpenFileDialog1.FileName
@@ -327,7 +330,7 @@ Public Class ImportTeacherSD
 
 
             Catch ex As Exception
-
+                If Not IsDisposed Then MsgBox("ERROR:" & ex.Source & " " & ex.Message)
             End Try
 
         Else
@@ -376,7 +379,7 @@ Public Class ImportTeacherSD
                 Using MYCOmmand As OleDbCommand = New OleDbCommand()
                     MYCOmmand.Connection = MyCnn
                     'striclusing following way
-                    MYCOmmand.CommandText = "INSERT INTO [MS Access;Database=enterprisedb.mdb; PWD=YOUR_DB_PASSWORD].[TeacherData] SELECT * FROM [TeacherData$]"
+                    MYCOmmand.CommandText = "INSERT INTO [MS Access;Database=" & Application.StartupPath & "\enterprisedb.mdb; PWD=YOUR_DB_PASSWORD].[TeacherData] SELECT * FROM [TeacherData$]"
                     If MyCnn.State = ConnectionState.Open Then
                         MyCnn.Close()
 

@@ -69,6 +69,13 @@ Public Class ExceltoStudentTests
     End Sub
 
     <Fact>
+    Public Sub CancelAtTheFileDialogClosesTheFormAndReadsNothing()
+        Dim form As ExceltoStudent = Run(Of ExceltoStudent)(Nothing, "Button2", "btnExcel")
+        Assert.True(form.IsDisposed)
+        Assert.DoesNotContain("एक्सेल शीट त्रुटी पूर्ण  है  ", Messages)
+    End Sub
+
+    <Fact>
     Public Sub SheetWithoutAcceptedRowsIsPreviewedWhole()
         Dim form As ExceltoStudent = Imported(Export(Student("Asha", "Pending"), Student("Bina", "Rejected")))
         Assert.Contains("शाला दर्पण शीट से रिकॉर्ड फ़िल्टर नहीं हो सका ", Messages)

@@ -40,4 +40,11 @@ Public Class ImportTeacherSDTests
         Assert.Equal({"Anil"}, Table("TeacherData").Rows.Cast(Of DataRow)().Select(Function(r) r("EmpName")))
         Assert.True(form.IsDisposed)
     End Sub
+
+    <Fact>
+    Public Sub CancelAtTheFileDialogClosesTheFormAndReadsNothing()
+        Dim form As ImportTeacherSD = Run(Of ImportTeacherSD)(Nothing, "Button4", "Button1")
+        Assert.True(form.IsDisposed)
+        Assert.DoesNotContain("एक्सेल शीट त्रुटी पूर्ण  है  ", Messages)
+    End Sub
 End Class

@@ -7,8 +7,9 @@ Imports NPOI.SS.UserModel
 
 ''' <summary>
 ''' Runs the program's forms as a user does, under Xvfb. The forms find enterprisedb.mdb beside the
-''' program (Application.StartupPath, the test host's folder here) and Save finds it in the current
-''' folder, so each test puts a fresh copy of the shipped file there and works in that folder.
+''' program (Application.StartupPath, the test host's folder here), so each test puts a fresh copy
+''' of the shipped file there. It works in the spreadsheets' folder, where Windows' file dialog
+''' leaves the current folder.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
@@ -19,8 +20,8 @@ Public MustInherit Class FormTest
 
     Protected Sub New()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "enterprisedb.mdb"), Db, True)
-        Environment.CurrentDirectory = Application.StartupPath
         Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -91,7 +92,8 @@ Public MustInherit Class FormTest
 
     ''' <summary>
     ''' Clicks the button and answers each dialog it opens: a Yes/No/Cancel question with answer,
-    ''' a file dialog with file, any other message with OK. Their texts go into Messages.
+    ''' a file dialog with file (Cancel when it is Nothing), any other message with OK. Their texts
+    ''' go into Messages.
     ''' </summary>
     Protected Sub Click(ByVal button As Button, Optional ByVal file As String = Nothing, Optional ByVal answer As DialogResult = DialogResult.Yes)
         Dim answered As New HashSet(Of Form)
@@ -107,7 +109,7 @@ Public MustInherit Class FormTest
                         answered.Add(f)
                         Dim controls As List(Of Control) = AllControls(f)
                         controls.First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = file
-                        CType(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text = "Open"), Button).PerformClick()
+                        CType(controls.First(Function(c) TypeOf c Is Button AndAlso c.Text = If(file Is Nothing, "Cancel", "Open")), Button).PerformClick()
                     End If
                 Next
             End Sub

@@ -1,7 +1,8 @@
 ' STAND-IN for Microsoft Excel as the program reaches it through Microsoft.Office.Interop.Excel.
 ' There is no Excel and no COM here, so this holds only the members that the Import buttons call
 ' and does their work on the .xls file itself through NPOI. Close writes the workbook back to its
-' file, the answer that this workflow needs at Excel's save prompt.
+' file unless SaveChanges is False; without it, that is the answer this workflow needs at Excel's
+' save prompt.
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports NPOI.HSSF.UserModel
@@ -58,7 +59,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public Sub Close()
+        Public Sub Close(Optional ByVal SaveChanges As Boolean = True)
+            If Not SaveChanges Then Return
             Using file As New FileStream(path, FileMode.Create)
                 book.Write(file)
             End Using
@@ -154,10 +156,13 @@ Namespace Global.Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>Criteria1 "=text": hides the rows whose Field-th cell does not show that text.</summary>
+        ''' <summary>
+        ''' Criteria1 "=text": hides the rows whose Field-th cell does not show that text. The range's
+        ''' first row is the filter's header and stays visible.
+        ''' </summary>
         Public Function AutoFilter(ByVal Field As Integer, ByVal Criteria1 As String, ByVal [Operator] As XlAutoFilterOperator) As Object
             Dim formatter As New DataFormatter()
-            For Each r As Integer In rowNumbers
+            For Each r As Integer In rowNumbers.Skip(1)
                 Dim row As IRow = owner.Sheet.GetRow(r)
                 Dim text As String = If(row Is Nothing, "", formatter.FormatCellValue(row.GetCell(firstColumn + Field - 1)))
                 If String.Equals(text, Criteria1.Substring(1), StringComparison.OrdinalIgnoreCase) Then owner.Hidden.Remove(r) Else owner.Hidden.Add(r)
