@@ -9,13 +9,14 @@ Imports NPOI.SS.UserModel
 ''' Runs the program's forms as a user does, under Xvfb. The forms find enterprisedb.mdb beside the
 ''' program (Application.StartupPath, the test host's folder here), so each test puts a fresh copy
 ''' of the shipped file there. It works in the spreadsheets' folder, where Windows' file dialog
-''' leaves the current folder.
+''' leaves the current folder. That folder keeps one name, as Mono's file dialog opens the folder
+''' it last used (~/.mono/mwf_config) and stops at a message when that folder is gone.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
 
     Protected ReadOnly Db As String = Path.Combine(Application.StartupPath, "enterprisedb.mdb")
-    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "SELVORIO.Tests")
     Protected Messages As New List(Of String)
 
     Protected Sub New()
