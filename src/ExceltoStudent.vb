@@ -13,7 +13,7 @@ Public Class ExceltoStudent
     ''' <summary>
     ''' Blinks Label4 so that the current step prompt catches the user's eye.
     ''' </summary>
-    Private Sub Timer4_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Me.Label4.Visible = Not Me.Label4.Visible
     End Sub
     Public Sub New()
@@ -67,7 +67,7 @@ Public Class ExceltoStudent
     ''' <summary>
     ''' Empties StudentRecord, then enables only the Import button.
     ''' </summary>
-    Private Sub Button2_Click_(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Label4.Text = "Click For Import Data From Shala Darpan "
         'Creating object of a connection
 

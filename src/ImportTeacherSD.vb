@@ -30,7 +30,7 @@ Public Class ImportTeacherSD
     ''' Timer1 runs at 500 ms from Load, so Label8 blinks once a second as the prompt for the next
     ''' step.
     ''' </summary>
-    Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Label8.Visible = Not Label8.Visible
     End Sub
 
@@ -42,7 +42,7 @@ Public Class ImportTeacherSD
     ''' This handler and InsertAccess_Load both handle Load. Only Button4 is enabled at start, so
     ''' the table must be emptied before an import.
     ''' </summary>
-    Private Sub ExceltoStudent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ImportTeacherSD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Timer1.Interval = 500
         Timer1.Start()
         Button4.Enabled = True
@@ -80,7 +80,7 @@ Public Class ImportTeacherSD
         Me.DataGridView1.DataSource = dt
     End Sub
 
-    Private Sub Button2_Click_(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Label8.Text = "Click For Import Data From Shala Darpan "
         Dim command As OleDbCommand
         Dim c As New OleDbConnection
@@ -119,7 +119,7 @@ Public Class ImportTeacherSD
 
     End Sub
 
-    Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 
         ' Only Yes continues; No or Cancel closes the form.
@@ -362,7 +362,7 @@ Public Class ImportTeacherSD
     ''' This handler and Button5_Click both handle Button5.Click, and the latter is empty.
     ''' strFileName is set by the import step, so Save must follow an import.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Label8.Text = "Close and see your Report"
 
 

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Public Class newadmission
-    Private Sub frmfacultyclass_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub newadmission_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mySelectQuery("SELECT * from SSNtable")
         LoadData(DataGridView1, "SSNtable")
     End Sub
