@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Data.OleDb
 
 ''' <summary>
@@ -136,7 +135,6 @@ Public Class ExceltoStudent
 
             If (fd.ShowDialog() = DialogResult.OK) Then
 
-                Dim DataDir As String = fd.FileName
                 Dim excelApp As New Microsoft.Office.Interop.Excel.ApplicationClass()
 
                 Dim excelWorkbook As Microsoft.Office.Interop.Excel.Workbook = excelApp.Workbooks.Open(fd.FileName)
@@ -145,7 +143,7 @@ Public Class ExceltoStudent
 
                 Dim excelWorksheet As Microsoft.Office.Interop.Excel.Worksheet
                 Try
-                    excelWorksheet = DirectCast(excelWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+                    excelWorksheet = excelWorkbook.Worksheets(1)
                     ' The sheet name "Student Record" is looked up again below and read as
                     ' [Student Record$] by the append in Button3_Click.
                     excelWorksheet.Name = "Student Record"
@@ -156,7 +154,7 @@ Public Class ExceltoStudent
                 End Try
                 ' Fetched again because the earlier assignment sits inside the Try and may not
                 ' have run.
-                excelWorksheet = DirectCast(excelWorkbook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+                excelWorksheet = excelWorkbook.Worksheets(1)
 
                 'you can use here any specific range in excel sheet like following
                 Dim rngData As Microsoft.Office.Interop.Excel.Range = excelWorksheet.Range("$A$1:$AD$4800")
@@ -179,7 +177,7 @@ Public Class ExceltoStudent
                 ' formatting columns of caption and assigning database specified names.
 
                 Try
-                    excelWorksheet = DirectCast(excelWorkbook.Worksheets("Student Record"), Microsoft.Office.Interop.Excel.Worksheet)
+                    excelWorksheet = excelWorkbook.Worksheets("Student Record")
                     ' With HDR=YES these header texts become the OLE DB field names. The append in
                     ' Button3_Click reads them through SELECT *.
                     excelWorksheet.Cells(1, 1) = "SchoolClass"
@@ -257,14 +255,10 @@ Public Class ExceltoStudent
                     ' connection then fails, and the form closes with a message.
                     Case ".xls"
                         conStr = String.Format(Excel03ConString, fullFileName, yesno)
-                        Dim fileInfo As FileInfo = New FileInfo(fd.FileName)
-                        Dim FileConnect As String = fd.FileName
                         Exit Select
 
                     Case ".xlsx"
                         conStr = String.Format(Excel07ConString, fullFileName, yesno)
-                        Dim fileInfo As FileInfo = New FileInfo(fd.FileName)
-                        Dim FileConnect As String = fd.FileName
                         Exit Select
 
                 End Select
@@ -276,7 +270,6 @@ Public Class ExceltoStudent
                             cmdExcel.Connection = connExcel
                             connExcel.Open()
                             Dim dtsql As DataTable = connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
-                            Dim dtexcel As DataTable = connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
                             ' Takes whichever sheet or named range the provider lists first. It
                             ' becomes the table name in the SELECT below and in da.Fill.
                             sheetName = dtsql.Rows(0)("TABLE_NAME").ToString()
@@ -293,7 +286,7 @@ Public Class ExceltoStudent
                     Using cmdExcel As New OleDbCommand()
                         Using odaExcel As New OleDbDataAdapter()
                             Dim dtExcel As New DataTable()
-                            cmdExcel.CommandText = (Convert.ToString("SELECT * From [") & sheetName) + "]"
+                            cmdExcel.CommandText = "SELECT * From [" & sheetName & "]"
 
                             cmdExcel.Connection = connExcel
                             connExcel.Open()
@@ -361,8 +354,6 @@ Public Class ExceltoStudent
 
         Try
 
-            Dim strcn As String = " & Application.StartupPath & \enterprisedb.mdb;Jet OLEDB:Database Password=YourDbPassword;"
-            Dim sSheet As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
             Dim sBrokSchema As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
             Using oleCon As New OleDbConnection(sBrokSchema), Sqlcmd As OleDbCommand = New OleDbCommand
                 Sqlcmd.Connection = oleCon

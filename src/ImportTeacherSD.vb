@@ -131,7 +131,6 @@ Public Class ImportTeacherSD
                }
             Me.OpenFileDialog1.FileName = OpenFileDialog1.FileName
             If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-                Dim FilePath_Name_toUse As String = OpenFileDialog1.FileName
                 Dim xlApp As New Microsoft.Office.Interop.Excel.Application
                 Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
                 xlWorkBook = xlApp.Workbooks.Open(OpenFileDialog1.FileName)
@@ -231,18 +230,12 @@ Public Class ImportTeacherSD
                     Case ".xls"
                         'Excel 97-03.
                         conStr = String.Format(Excel03ConString, filePath, header)
-                        Dim fi As FileInfo = New FileInfo(OpenFileDialog1.FileName)
-
-                        Dim strFileName As String = OpenFileDialog1.FileName
                         Exit Select
 
                     Case ".xlsx"
 
                         'Excel 07.
                         conStr = String.Format(Excel07ConString, filePath, header)
-                        Dim fi As FileInfo = New FileInfo(OpenFileDialog1.FileName)
-
-                        Dim strFileName As String = OpenFileDialog1.FileName
                         Exit Select
                 End Select
                 Try
@@ -258,7 +251,6 @@ Public Class ImportTeacherSD
 
                             'Step 4: Getting the Sheetname from Excel file
                             Dim dtExcelSchema As DataTable = connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
-                            connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
                             ' Only the first table the schema returns is read. A workbook with no
                             ' tables makes Rows(0) throw, which shows the message and closes the
                             ' form.
@@ -289,7 +281,7 @@ Public Class ImportTeacherSD
                             Dim dtExcelData As DataTable = New DataTable()
 
                             'Step 3:Read the Data from each sheet of Excel File
-                            subjectscmd.CommandText = Convert.ToString("SELECT * From [") & sheetName & "]"
+                            subjectscmd.CommandText = "SELECT * From [" & sheetName & "]"
                             subjectscmd.Connection = excelConnection
 
                             'Step 4: OpenConnection with Excel File
@@ -370,8 +362,6 @@ Public Class ImportTeacherSD
             ' You might need same .mdb file , there could be openeing problem due to connectivity which version of ms access you are using
             ' please visit following site for more details.
             ' http://www.connectionstrings.com/access-2007/
-            Dim Connstring As String = " & Application.StartupPath & \enterprisedb.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-            Dim Error_connection As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
             Dim MYCon As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
 
 
