@@ -269,10 +269,10 @@ Public Class ExceltoStudent
                         Using cmdExcel As New OleDbCommand()
                             cmdExcel.Connection = connExcel
                             connExcel.Open()
-                            Dim dtsql As DataTable = connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
+                            Dim dtExcelSchema As DataTable = connExcel.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
                             ' Takes whichever sheet or named range the provider lists first. It
                             ' becomes the table name in the SELECT below and in da.Fill.
-                            sheetName = dtsql.Rows(0)("TABLE_NAME").ToString()
+                            sheetName = dtExcelSchema.Rows(0)("TABLE_NAME").ToString()
                             connExcel.Close()
                         End Using
                     End Using
@@ -296,7 +296,7 @@ Public Class ExceltoStudent
                             strFileName = fd.FileName
                             Try
                                 DataGridView1.DataSource = dtExcel
-                            Catch abcd As Exception
+                            Catch ex As Exception
                                 MessageBox.Show("Excel Sheet Problem ")
 
                             End Try
@@ -354,8 +354,8 @@ Public Class ExceltoStudent
 
         Try
 
-            Dim sBrokSchema As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
-            Using oleCon As New OleDbConnection(sBrokSchema), Sqlcmd As OleDbCommand = New OleDbCommand
+            Dim excelConString As String = "provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & strFileName & ";Extended Properties=Excel 8.0;"
+            Using oleCon As New OleDbConnection(excelConString), Sqlcmd As OleDbCommand = New OleDbCommand
                 Sqlcmd.Connection = oleCon
                 ' The connection is opened on the spreadsheet. The bracketed MS Access prefix
                 ' sends the rows into StudentRecord in the database, and the $ suffix names the

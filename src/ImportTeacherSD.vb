@@ -126,14 +126,14 @@ Public Class ImportTeacherSD
         Dim result As DialogResult = MessageBox.Show("क्या शाला दर्पण से स्टूडेंट रिपोर्ट एक्सेल फाइल डाउन लोड कर ली है ", "Important Query", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
         If result = Windows.Forms.DialogResult.Yes Then
-            Dim OpenFileDialog1 As New OpenFileDialog With { _
+            Dim fd As New OpenFileDialog With { _
                    .Filter = "Excel File|*.xls" _
                }
-            Me.OpenFileDialog1.FileName = OpenFileDialog1.FileName
-            If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            Me.OpenFileDialog1.FileName = fd.FileName
+            If fd.ShowDialog() = DialogResult.OK Then
                 Dim xlApp As New Microsoft.Office.Interop.Excel.Application
                 Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
-                xlWorkBook = xlApp.Workbooks.Open(OpenFileDialog1.FileName)
+                xlWorkBook = xlApp.Workbooks.Open(fd.FileName)
 
                 MessageBox.Show("कृपया थोडा इन्तजार करें ")
                 Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
@@ -154,13 +154,13 @@ Public Class ImportTeacherSD
                     ' Offset(1) and Resize(Rows - 1) turn A1:AD4800 into A2:AD4800, which is 4799
                     ' rows of 30 columns, so row 1 is never deleted. Rows below 4800 are never
                     ' filtered.
-                    Dim HeaderAndDataRange As Excel.Range = AllColumnsRange.Offset(1).Resize(.Rows.Count - 1)
+                    Dim DataRowsRange As Excel.Range = AllColumnsRange.Offset(1).Resize(.Rows.Count - 1)
 
                     ' Limit the data rows to just those with  = "Accepted"; row 1 is the filter's header
                     .AutoFilter(Field:=13, Criteria1:="=Accepted", Operator:=Excel.XlAutoFilterOperator.xlAnd)
 
                     Try
-                        Dim VisibleRowRange As Excel.Range = HeaderAndDataRange.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
+                        Dim VisibleRowRange As Excel.Range = DataRowsRange.SpecialCells(Excel.XlCellType.xlCellTypeVisible)
                         VisibleRowRange.EntireRow.Delete()
                     Catch ex As Exception
                         MessageBox.Show("शाला दर्पण शीट से रिकॉर्ड फ़िल्टर नहीं हो सका ")
@@ -217,7 +217,7 @@ Public Class ImportTeacherSD
                 Exit Sub
             End If
             Try
-                Dim filePath As String = OpenFileDialog1.FileName
+                Dim filePath As String = fd.FileName
                 Dim extension As String = Path.GetExtension(filePath)
                 ' HDR=YES makes row 1 the column names. rbHeaderYes starts checked and is hidden,
                 ' so the user cannot switch it.
@@ -264,14 +264,14 @@ Public Class ImportTeacherSD
                     MessageBox.Show("एक्सेल शीट त्रुटी पूर्ण  है  ")
                     Me.Close()
                 End Try
-                OpenFileDialog1.Dispose()
+                fd.Dispose()
 
                 Using excelConnection As OleDbConnection = New OleDbConnection(conStr)
 
                     'Step 1: Connection of the Excel File
                     ' OleDbCommand provides:- ::>for ADO.NET to execute commands at the data source to retrieve / modify data
                     ' Here, it retieves data from OLE DB data source  
-                    Using subjectscmd As OleDbCommand = New OleDbCommand()
+                    Using excelCommand As OleDbCommand = New OleDbCommand()
 
                         'Presenting the OLE DB data retrieved using the OleDbDataAdapter, which populates a DataSet object, to the Application.
                         ' Populating the DataSet using OleDbDataAdapter
@@ -281,20 +281,20 @@ Public Class ImportTeacherSD
                             Dim dtExcelData As DataTable = New DataTable()
 
                             'Step 3:Read the Data from each sheet of Excel File
-                            subjectscmd.CommandText = "SELECT * From [" & sheetName & "]"
-                            subjectscmd.Connection = excelConnection
+                            excelCommand.CommandText = "SELECT * From [" & sheetName & "]"
+                            excelCommand.Connection = excelConnection
 
                             'Step 4: OpenConnection with Excel File
                             excelConnection.Open()
 
-                            oda.SelectCommand = subjectscmd
+                            oda.SelectCommand = excelCommand
                             oda.Fill(dtExcelData)
 
                             'Step 6: Close Connection of the Excel File 
                             excelConnection.Close()
 
                             ''operation for nderstanding which excel file is imporetd
-                            strFileName = OpenFileDialog1.FileName()
+                            strFileName = fd.FileName()
                             'Step 7: Assign the Column name and Populate the datagrid by assigning the datasource.
                             Try
 
